@@ -221,7 +221,7 @@ Public Class Form1
 
                         Dim _Dok As New JK_Struktury.Dokument_VAT_Class
                         _Dok.DataWystawienia = JK_Data_Parse(xlws.Range(_KWystawienia).Cells.Value, "Pole: Data Wystawienia||Plik: " & _Pliki)
-                        _Dok.DataOperacji = JK_Data_Parse(xlws.Range(_KOperacji).Cells.Value, "Pole: Data Wystawienia||Plik: " & _Pliki)
+                        _Dok.DataOperacji = JK_Data_Parse(xlws.Range(_KOperacji).Cells.Value, "Pole: Data Operacji||Plik: " & _Pliki)
 
                         ' Only the demo keeps just the documents whose operation date falls in the
                         ' picker range. The full version keeps every file, whatever the pickers
