@@ -24,7 +24,7 @@ Public Class EksportTests
         Rejestr_Zapisz("Nazwa firmy", "Kowalski & Syn")
         Using _Okna As New Okna, _Forma = _Okna.Uruchom()
             Dim _Folder = Folder_Faktur()
-            WczytajTests.Wczytaj(_Okna, _Forma, _Folder)
+            WczytajTests.Wczytaj(_Forma, _Folder)
             Dim _Plik = Eksportuj(_Forma)
 
             Assert.Equal("1112223344", _Plik.Descendants(tns + "NIP").Single().Value)
@@ -41,7 +41,7 @@ Public Class EksportTests
             Assert.False(_Forma.Button_Zapisz.Enabled)
 
             ' Without the invoices that have no NIP.
-            WczytajTests.Wczytaj(_Okna, _Forma, _Folder)
+            WczytajTests.Wczytaj(_Forma, _Folder)
             CType(_Forma.Controls.Find("CheckBox_PomijajParagony", True)(0), CheckBox).Checked = True
             Dim _Wiersz = Eksportuj(_Forma).Descendants(tns + "SprzedazWiersz").Single()
             Assert.Equal({"1", "FV 1/2026"}, {_Wiersz.Element(tns + "LpSprzedazy").Value, _Wiersz.Element(tns + "DowodSprzedazy").Value})

@@ -20,7 +20,7 @@ Public Class KonfiguracjaTests
                                           End Sub)
                 Dim _Folder = Nowy_Folder()
                 Zapisz_Skoroszyt(IO.Path.Combine(_Folder, "f.xls"), "Faktury", "I1", Dzien(4), "I2", Dzien(4), "B2", "FV 9/2026", "F11", "inna")
-                Assert.Equal("FV 9/2026", Assert.Single(WczytajTests.Wczytaj(_Okna, _Forma, _Folder).Rows.Cast(Of DataGridViewRow)).Cells(0).Value)
+                Assert.Equal("FV 9/2026", Assert.Single(WczytajTests.Wczytaj(_Forma, _Folder).Rows.Cast(Of DataGridViewRow)).Cells(0).Value)
 
                 ' Closed without "Zapisz": nothing is stored.
                 Konfiguruj(_Okna, _Forma, Sub(f, p)
