@@ -180,9 +180,9 @@ Public Class Form1
         Dim _TVATNP As Object = Rejestr_Odczytaj("Komórka: Tabela VAT: VAT NP")
 
 
+        Dim xlApp As Object = Nothing
         Try
 
-            Dim xlApp As Object
             Try
                 '  Nowa instancja exela
                 xlApp = New excel.Application
@@ -341,6 +341,7 @@ Public Class Form1
 
 
         Catch ex As Exception
+            If Not IsNothing(xlApp) Then xlApp.Quit()
             JK_Progres_Ukryj(JK_Progres)
             JK_Komunikat(_Tlo.czerwony, _Ikona.Maska_Error, "Błąd", ex.Message)
             Button_Zapisz.Text = "Rozpocznij eksportt"
@@ -409,142 +410,151 @@ Public Class Form1
             JK_Progres_Pokaz_Center_Form(Me, JK_Progres)
 
             Dim _W As System.Text.Encoding = System.Text.Encoding.GetEncoding("UTF-8")
-            ' The timestamp to the second gives each export its own file name. With append set to
-            ' False, an existing file of the same name is overwritten.
-            Dim _SW As IO.TextWriter = New IO.StreamWriter((JK_LastChar(FolderBrowserDialog1.SelectedPath, "\") & "Plik eksportu z dnia " & Format(Now, "yyy-MM-dd HH-mm-ss") & ".xml").ToString, False, _W)
-            _SW.WriteLine("<?xml version=""1.0"" encoding=""UTF-8""?>")
-            _SW.WriteLine("<tns:JPK xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:tns=""http://jpk.mf.gov.pl/wzor/2017/11/13/1113/"" xmlns:etd=""http://crd.gov.pl/xml/schematy/dziedzinowe/mf/2016/01/25/eD/DefinicjeTypy/"">")
-            _SW.WriteLine("<tns:Naglowek>")
-            _SW.WriteLine("<tns:KodFormularza wersjaSchemy=""1-1"" kodSystemowy=""JPK_VAT (3)"">JPK_VAT</tns:KodFormularza>")
-            _SW.WriteLine("<tns:WariantFormularza>3</tns:WariantFormularza>")
-            ' 0 marks a first submission rather than a correction.
-            _SW.WriteLine("<tns:CelZlozenia>0</tns:CelZlozenia>")
-            ' "T" is not a format specifier, so it is copied literally between the date and the
-            ' time.
-            _SW.WriteLine("<tns:DataWytworzeniaJPK>" & Format(Now, "yyyy-MM-ddTHH:mm:ss") & "</tns:DataWytworzeniaJPK>")
-            ' The period comes from the pickers. In the full version the rows written are not
-            ' filtered by it.
-            _SW.WriteLine("<tns:DataOd>" & _Data1 & "</tns:DataOd>")
-            _SW.WriteLine("<tns:DataDo>" & _Data2 & "</tns:DataDo>")
-            _SW.WriteLine("<tns:NazwaSystemu>JK_Excel2JPK_VAT (" & _Copyright & ")</tns:NazwaSystemu>")
-            _SW.WriteLine("</tns:Naglowek>")
+            Dim _SW As IO.TextWriter = Nothing
+            Try
+                ' The timestamp to the second gives each export its own file name. With append set to
+                ' False, an existing file of the same name is overwritten.
+                _SW = New IO.StreamWriter((JK_LastChar(FolderBrowserDialog1.SelectedPath, "\") & "Plik eksportu z dnia " & Format(Now, "yyy-MM-dd HH-mm-ss") & ".xml").ToString, False, _W)
+                _SW.WriteLine("<?xml version=""1.0"" encoding=""UTF-8""?>")
+                _SW.WriteLine("<tns:JPK xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:tns=""http://jpk.mf.gov.pl/wzor/2017/11/13/1113/"" xmlns:etd=""http://crd.gov.pl/xml/schematy/dziedzinowe/mf/2016/01/25/eD/DefinicjeTypy/"">")
+                _SW.WriteLine("<tns:Naglowek>")
+                _SW.WriteLine("<tns:KodFormularza wersjaSchemy=""1-1"" kodSystemowy=""JPK_VAT (3)"">JPK_VAT</tns:KodFormularza>")
+                _SW.WriteLine("<tns:WariantFormularza>3</tns:WariantFormularza>")
+                ' 0 marks a first submission rather than a correction.
+                _SW.WriteLine("<tns:CelZlozenia>0</tns:CelZlozenia>")
+                ' "T" is not a format specifier, so it is copied literally between the date and the
+                ' time.
+                _SW.WriteLine("<tns:DataWytworzeniaJPK>" & Format(Now, "yyyy-MM-ddTHH:mm:ss") & "</tns:DataWytworzeniaJPK>")
+                ' The period comes from the pickers. In the full version the rows written are not
+                ' filtered by it.
+                _SW.WriteLine("<tns:DataOd>" & _Data1 & "</tns:DataOd>")
+                _SW.WriteLine("<tns:DataDo>" & _Data2 & "</tns:DataDo>")
+                _SW.WriteLine("<tns:NazwaSystemu>JK_Excel2JPK_VAT (" & _Copyright & ")</tns:NazwaSystemu>")
+                _SW.WriteLine("</tns:Naglowek>")
 
 
-            _SW.WriteLine("<tns:Podmiot1>")
-            ' Spaces and dashes are removed. If the first two characters are not numeric, they are
-            ' taken as a country prefix and dropped. Example: "PL 123-456-78-90" gives
-            ' "1234567890".
-            _SW.WriteLine("<tns:NIP>" & IIf(IsNumeric(Mid(_NIP.ToString.Replace(" ", "").Replace("-", ""), 1, 2)) = False, Mid(_NIP.ToString.Replace(" ", "").Replace("-", ""), 3, 50), _NIP.ToString.Replace(" ", "").Replace("-", "")) & "</tns:NIP>")
-            ' Escape encodes &, <, >, quotes and apostrophes so names cannot break the XML.
-            _SW.WriteLine("<tns:PelnaNazwa>" & System.Security.SecurityElement.Escape(_Firma.Trim) & "</tns:PelnaNazwa>")
-            _SW.WriteLine("</tns:Podmiot1>")
-            '    End<tns:Podmiot></tns:Podmiot>---------------------------------------------------------------------------------
+                _SW.WriteLine("<tns:Podmiot1>")
+                ' Spaces and dashes are removed. If the first two characters are not numeric, they are
+                ' taken as a country prefix and dropped. Example: "PL 123-456-78-90" gives
+                ' "1234567890".
+                _SW.WriteLine("<tns:NIP>" & IIf(IsNumeric(Mid(_NIP.ToString.Replace(" ", "").Replace("-", ""), 1, 2)) = False, Mid(_NIP.ToString.Replace(" ", "").Replace("-", ""), 3, 50), _NIP.ToString.Replace(" ", "").Replace("-", "")) & "</tns:NIP>")
+                ' Escape encodes &, <, >, quotes and apostrophes so names cannot break the XML.
+                _SW.WriteLine("<tns:PelnaNazwa>" & System.Security.SecurityElement.Escape(_Firma.Trim) & "</tns:PelnaNazwa>")
+                _SW.WriteLine("</tns:Podmiot1>")
+                '    End<tns:Podmiot></tns:Podmiot>---------------------------------------------------------------------------------
 
-            Dim _LiczbaWierszySprzedazy As Integer = 0
-            Dim _PodatekNalezny As Double = 0
-
-
-            Dim _LiczbaWierszyZakupy As Integer = 0
-            Dim _PodatekNaliczony As Double = 0
-
-            ' ----------------------------------------------------------------------------------
-
-            For Each _Dok1 As JK_Struktury.Dokument_VAT_Class In _Dokumenty.Dokumenty_VAT
-
-                Dim _Pomijaj As Boolean = False
-
-                ' With the box checked, documents with a blank NIP are skipped. They take no
-                ' LpSprzedazy number, so the numbering stays consecutive.
-                If CheckBox_PomijajParagony.Checked And _Dok1.Podmiot.Nip.Trim = "" Then _Pomijaj = True
-
-                If _Pomijaj = False Then
+                Dim _LiczbaWierszySprzedazy As Integer = 0
+                Dim _PodatekNalezny As Double = 0
 
 
-                    JK_Progres.Label.Text = "Eksport dokumentu: " & _Dok1.NrDokumentu
-                    Application.DoEvents()
-                    _LiczbaWierszySprzedazy += 1
+                Dim _LiczbaWierszyZakupy As Integer = 0
+                Dim _PodatekNaliczony As Double = 0
 
-                    _SW.WriteLine("<tns:SprzedazWiersz>")
-                    _SW.WriteLine("<tns:LpSprzedazy>" & CStr(_LiczbaWierszySprzedazy) & "</tns:LpSprzedazy>")
-                    _SW.WriteLine("<tns:NrKontrahenta>" & (_Dok1.Podmiot.Nip_Kraj & _Dok1.Podmiot.Nip).Trim & "</tns:NrKontrahenta>")
-                    _SW.WriteLine("<tns:NazwaKontrahenta>" & System.Security.SecurityElement.Escape(_Dok1.Podmiot.Nazwa) & "</tns:NazwaKontrahenta>")
-                    _SW.WriteLine("<tns:AdresKontrahenta>" & System.Security.SecurityElement.Escape(_Dok1.Podmiot.Adres.KodPocztowy & " " & _Dok1.Podmiot.Adres.Miasto & ", " & _Dok1.Podmiot.Adres.Ulica) & "</tns:AdresKontrahenta>")
-                    _SW.WriteLine("<tns:DowodSprzedazy>" & System.Security.SecurityElement.Escape(_Dok1.NrDokumentu) & "</tns:DowodSprzedazy>")
-                    _SW.WriteLine("<tns:DataWystawienia>" & Format(_Dok1.DataWystawienia, "yyyy-MM-dd") & "</tns:DataWystawienia>")
-                    _SW.WriteLine("<tns:DataSprzedazy>" & Format(_Dok1.DataOperacji, "yyyy-MM-dd") & "</tns:DataSprzedazy>")
+                ' ----------------------------------------------------------------------------------
 
+                For Each _Dok1 As JK_Struktury.Dokument_VAT_Class In _Dokumenty.Dokumenty_VAT
 
-                    For Each _Poz As JK_Struktury.Dokument_VAT_Class.Pozycja In _Dok1.Pozycje
+                    Dim _Pomijaj As Boolean = False
 
-                        ' Taxed 0%, ZW and NP rows all go into K_13 and add nothing to
-                        ' PodatekNalezny.
-                        If _Poz.StawkaVAT = 0 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.Opodatkowane Then
-                            ' The amount is printed with the current culture, any "." is turned
-                            ' into "," and it is parsed back, which assumes a culture with a
-                            ' decimal comma such as Polish. It is then rounded half away from zero
-                            ' and "," is turned into "." for the XML. Example: 10.125 becomes
-                            ' "10,125", then 10.13, then "10.13".
-                            _SW.WriteLine("<tns:K_13>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_13>")
-                        End If
+                    ' With the box checked, documents with a blank NIP are skipped. They take no
+                    ' LpSprzedazy number, so the numbering stays consecutive.
+                    If CheckBox_PomijajParagony.Checked And _Dok1.Podmiot.Nip.Trim = "" Then _Pomijaj = True
 
-                        If _Poz.StawkaVAT = 0 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.ZW Then
-                            _SW.WriteLine("<tns:K_13>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_13>")
-                        End If
-
-                        If _Poz.StawkaVAT = 0 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.NP Then
-                            _SW.WriteLine("<tns:K_13>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_13>")
-                        End If
-
-                        If _Poz.StawkaVAT = 5 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.Opodatkowane Then
-                            _SW.WriteLine("<tns:K_15>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_15>")
-                            _SW.WriteLine("<tns:K_16>" & Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_16>")
-
-                            ' The total is summed from already rounded values, so PodatekNalezny
-                            ' equals the sum of the K_16, K_18 and K_20 values written.
-                            _PodatekNalezny += Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero)
-                        End If
+                    If _Pomijaj = False Then
 
 
-                        If _Poz.StawkaVAT = 8 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.Opodatkowane Then
-                            _SW.WriteLine("<tns:K_17>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_17>")
-                            _SW.WriteLine("<tns:K_18>" & Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_18>")
+                        JK_Progres.Label.Text = "Eksport dokumentu: " & _Dok1.NrDokumentu
+                        Application.DoEvents()
+                        _LiczbaWierszySprzedazy += 1
 
-                            _PodatekNalezny += Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero)
-                        End If
-
-
-                        If _Poz.StawkaVAT = 23 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.Opodatkowane Then
-
-                            _SW.WriteLine("<tns:K_19>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_19>")
-                            _SW.WriteLine("<tns:K_20>" & Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_20>")
-
-                            _PodatekNalezny += Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero)
-                        End If
+                        _SW.WriteLine("<tns:SprzedazWiersz>")
+                        _SW.WriteLine("<tns:LpSprzedazy>" & CStr(_LiczbaWierszySprzedazy) & "</tns:LpSprzedazy>")
+                        _SW.WriteLine("<tns:NrKontrahenta>" & (_Dok1.Podmiot.Nip_Kraj & _Dok1.Podmiot.Nip).Trim & "</tns:NrKontrahenta>")
+                        _SW.WriteLine("<tns:NazwaKontrahenta>" & System.Security.SecurityElement.Escape(_Dok1.Podmiot.Nazwa) & "</tns:NazwaKontrahenta>")
+                        _SW.WriteLine("<tns:AdresKontrahenta>" & System.Security.SecurityElement.Escape(_Dok1.Podmiot.Adres.KodPocztowy & " " & _Dok1.Podmiot.Adres.Miasto & ", " & _Dok1.Podmiot.Adres.Ulica) & "</tns:AdresKontrahenta>")
+                        _SW.WriteLine("<tns:DowodSprzedazy>" & System.Security.SecurityElement.Escape(_Dok1.NrDokumentu) & "</tns:DowodSprzedazy>")
+                        _SW.WriteLine("<tns:DataWystawienia>" & Format(_Dok1.DataWystawienia, "yyyy-MM-dd") & "</tns:DataWystawienia>")
+                        _SW.WriteLine("<tns:DataSprzedazy>" & Format(_Dok1.DataOperacji, "yyyy-MM-dd") & "</tns:DataSprzedazy>")
 
 
-                    Next
+                        For Each _Poz As JK_Struktury.Dokument_VAT_Class.Pozycja In _Dok1.Pozycje
+
+                            ' Taxed 0% rows go into K_13, ZW rows into K_10 and NP rows into
+                            ' K_11. None of them adds to PodatekNalezny.
+                            If _Poz.StawkaVAT = 0 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.Opodatkowane Then
+                                ' The amount is printed with the current culture, any "." is turned
+                                ' into "," and it is parsed back, which assumes a culture with a
+                                ' decimal comma such as Polish. It is then rounded half away from zero
+                                ' and "," is turned into "." for the XML. Example: 10.125 becomes
+                                ' "10,125", then 10.13, then "10.13".
+                                _SW.WriteLine("<tns:K_13>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_13>")
+                            End If
+
+                            If _Poz.StawkaVAT = 0 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.ZW Then
+                                _SW.WriteLine("<tns:K_10>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_10>")
+                            End If
+
+                            If _Poz.StawkaVAT = 0 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.NP Then
+                                _SW.WriteLine("<tns:K_11>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_11>")
+                            End If
+
+                            If _Poz.StawkaVAT = 5 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.Opodatkowane Then
+                                _SW.WriteLine("<tns:K_15>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_15>")
+                                _SW.WriteLine("<tns:K_16>" & Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_16>")
+
+                                ' The total is summed from already rounded values, so PodatekNalezny
+                                ' equals the sum of the K_16, K_18 and K_20 values written.
+                                _PodatekNalezny += Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero)
+                            End If
 
 
-                    _SW.WriteLine("</tns:SprzedazWiersz>")
-                    _SW.Flush()
+                            If _Poz.StawkaVAT = 8 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.Opodatkowane Then
+                                _SW.WriteLine("<tns:K_17>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_17>")
+                                _SW.WriteLine("<tns:K_18>" & Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_18>")
 
+                                _PodatekNalezny += Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero)
+                            End If
+
+
+                            If _Poz.StawkaVAT = 23 And _Poz.StawkaVAT_Flaga = JK_Struktury.Dokument_VAT_Class.Pozycja._StawkaVAT_Flaga.Opodatkowane Then
+
+                                _SW.WriteLine("<tns:K_19>" & Math.Round(CDbl(JK_Null(_Poz.Netto_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_19>")
+                                _SW.WriteLine("<tns:K_20>" & Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:K_20>")
+
+                                _PodatekNalezny += Math.Round(CDbl(JK_Null(_Poz.VAT_Wal, 0).ToString.Replace(".", ",")), 2, MidpointRounding.AwayFromZero)
+                            End If
+
+
+                        Next
+
+
+                        _SW.WriteLine("</tns:SprzedazWiersz>")
+                        _SW.Flush()
+
+                    End If
+
+
+                Next
+
+                ' The control section is written only when at least one row was written. An empty
+                ' export holds just the header and Podmiot1.
+                If _LiczbaWierszySprzedazy > 0 Then
+                    _SW.WriteLine("<tns:SprzedazCtrl>")
+                    _SW.WriteLine("<tns:LiczbaWierszySprzedazy>" & CStr(_LiczbaWierszySprzedazy) & "</tns:LiczbaWierszySprzedazy>")
+                    _SW.WriteLine("<tns:PodatekNalezny>" & Math.Round(_PodatekNalezny, 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:PodatekNalezny>")
+                    _SW.WriteLine("</tns:SprzedazCtrl>")
                 End If
 
-
-            Next
-
-            ' The control section is written only when at least one row was written. An empty
-            ' export holds just the header and Podmiot1.
-            If _LiczbaWierszySprzedazy > 0 Then
-                _SW.WriteLine("<tns:SprzedazCtrl>")
-                _SW.WriteLine("<tns:LiczbaWierszySprzedazy>" & CStr(_LiczbaWierszySprzedazy) & "</tns:LiczbaWierszySprzedazy>")
-                _SW.WriteLine("<tns:PodatekNalezny>" & Math.Round(_PodatekNalezny, 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".") & "</tns:PodatekNalezny>")
-                _SW.WriteLine("</tns:SprzedazCtrl>")
-            End If
-
-            _SW.WriteLine("</tns:JPK>")
-            _SW.Flush()
-            _SW.Close()
+                _SW.WriteLine("</tns:JPK>")
+                _SW.Flush()
+                _SW.Close()
+            Catch ex As Exception
+                If Not IsNothing(_SW) Then _SW.Close()
+                JK_Progres_Ukryj(JK_Progres)
+                Me.Enabled = True
+                JK_Komunikat(_Tlo.czerwony, _Ikona.Maska_Error, "Błąd", ex.Message)
+                Exit Sub
+            End Try
 
             JK_Progres_Ukryj(JK_Progres)
             ' Disabled after an export; loading again enables it.

@@ -40,7 +40,7 @@ Public Module Skoroszyty
 
     ''' <summary>
     ''' The load job's folder: two invoices in days 01-10 of this month (23% and 8% rows with a
-    ''' NIP; a ZW row without one) and a third dated outside the period.
+    ''' NIP; ZW and NP rows without one) and a third dated outside the period.
     ''' </summary>
     Public Function Folder_Faktur() As String
         Dim _Folder = Nowy_Folder()
@@ -48,7 +48,7 @@ Public Module Skoroszyty
                          "C13", "Alfa Sp. z o.o.", "C14", "ul. Prosta 1", "C15", "Kraków", "C16", "PL 123-456-78-90",
                          "C36", 100.5, "E36", 23.12, "C37", 50.0, "E37", 4.0)
         Zapisz_Skoroszyt(IO.Path.Combine(_Folder, "f2.xls"), "Arkusz1", "I1", Dzien(9), "I2", Dzien(9), "F11", "FV 2/2026",
-                         "C13", "Jan Kowalski", "C15", "Gdańsk", "C39", 200.0, "E39", 0.0)
+                         "C13", "Jan Kowalski", "C15", "Gdańsk", "C39", 200.0, "E39", 0.0, "C40", 30.0)
         Zapisz_Skoroszyt(IO.Path.Combine(_Folder, "f3.xls"), "Arkusz1", "I1", Dzien(20), "I2", Dzien(20), "F11", "FV 3/2026",
                          "C13", "Beta", "C16", "9876543210", "C36", 10.0, "E36", 2.3)
         Return _Folder

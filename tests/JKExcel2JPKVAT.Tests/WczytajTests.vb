@@ -20,7 +20,7 @@ Public Class WczytajTests
 
             Assert.Equal(2, _Wiersze.Count)
             Assert.Equal(New Object() {"FV 1/2026", Dzien(2), "PL1234567890", "Alfa Sp. z o.o.", 150.5, 27.12, 177.62}, _Wiersze(0))
-            Assert.Equal(New Object() {"FV 2/2026", Dzien(9), "", "Jan Kowalski", 200.0, 0.0, 200.0}, _Wiersze(1))
+            Assert.Equal(New Object() {"FV 2/2026", Dzien(9), "", "Jan Kowalski", 230.0, 0.0, 230.0}, _Wiersze(1))
             Assert.EndsWith(": 2", _Forma.Button_Zapisz.Text)
             Assert.True(_Forma.Button_Zapisz.Enabled)
         End Using
