@@ -61,7 +61,6 @@ Public Class Form1
 
     End Sub
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim _DEMO As Object = _Czy_Wersja_Demo
         SS_Dolny.Visible = True
         SS_Gorny.Visible = True
         Rejestr_Zapisz("Parametry2", JK_Kr(JK_Kr(Now.ToString & 12345)))
@@ -388,7 +387,6 @@ Public Class Form1
 
         Dim _NIP As String = Rejestr_Odczytaj("NIP").ToString.Trim
         Dim _Firma As String = Rejestr_Odczytaj("Nazwa firmy").ToString.Trim
-        Dim _Parametry As String = ""
 
 
         Dim _Data1 As String = Format(DateTimePicker1.Value, "yyyy-MM-dd")
@@ -445,10 +443,6 @@ Public Class Form1
 
                 Dim _LiczbaWierszySprzedazy As Integer = 0
                 Dim _PodatekNalezny As Double = 0
-
-
-                Dim _LiczbaWierszyZakupy As Integer = 0
-                Dim _PodatekNaliczony As Double = 0
 
                 ' ----------------------------------------------------------------------------------
 
