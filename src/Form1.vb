@@ -204,7 +204,7 @@ Public Class Form1
 
                 Dim _Pliki As String
                 For Each foundFile1 As String In My.Computer.FileSystem.GetFiles(_pl, FileIO.SearchOption.SearchTopLevelOnly, "*.xls")
-                    _Pliki = foundFile1.ToString
+                    _Pliki = foundFile1
                     Dim _NazwaPliku As String() = _Pliki.Split("\")
                     ' Skips names starting with "~", the lock files Excel creates beside open
                     ' workbooks.
@@ -412,7 +412,7 @@ Public Class Form1
             Try
                 ' The timestamp to the second gives each export its own file name. With append set to
                 ' False, an existing file of the same name is overwritten.
-                _SW = New IO.StreamWriter((JK_LastChar(FolderBrowserDialog1.SelectedPath, "\") & "Plik eksportu z dnia " & Format(Now, "yyy-MM-dd HH-mm-ss") & ".xml").ToString, False, _W)
+                _SW = New IO.StreamWriter(JK_LastChar(FolderBrowserDialog1.SelectedPath, "\") & "Plik eksportu z dnia " & Format(Now, "yyy-MM-dd HH-mm-ss") & ".xml", False, _W)
                 _SW.WriteLine("<?xml version=""1.0"" encoding=""UTF-8""?>")
                 _SW.WriteLine("<tns:JPK xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:tns=""http://jpk.mf.gov.pl/wzor/2017/11/13/1113/"" xmlns:etd=""http://crd.gov.pl/xml/schematy/dziedzinowe/mf/2016/01/25/eD/DefinicjeTypy/"">")
                 _SW.WriteLine("<tns:Naglowek>")
@@ -435,7 +435,7 @@ Public Class Form1
                 ' Spaces and dashes are removed. If the first two characters are not numeric, they are
                 ' taken as a country prefix and dropped. Example: "PL 123-456-78-90" gives
                 ' "1234567890".
-                _SW.WriteLine("<tns:NIP>" & IIf(IsNumeric(Mid(_NIP.ToString.Replace(" ", "").Replace("-", ""), 1, 2)) = False, Mid(_NIP.ToString.Replace(" ", "").Replace("-", ""), 3, 50), _NIP.ToString.Replace(" ", "").Replace("-", "")) & "</tns:NIP>")
+                _SW.WriteLine("<tns:NIP>" & IIf(IsNumeric(Mid(_NIP.Replace(" ", "").Replace("-", ""), 1, 2)) = False, Mid(_NIP.Replace(" ", "").Replace("-", ""), 3, 50), _NIP.Replace(" ", "").Replace("-", "")) & "</tns:NIP>")
                 ' Escape encodes &, <, >, quotes and apostrophes so names cannot break the XML.
                 _SW.WriteLine("<tns:PelnaNazwa>" & System.Security.SecurityElement.Escape(_Firma.Trim) & "</tns:PelnaNazwa>")
                 _SW.WriteLine("</tns:Podmiot1>")
