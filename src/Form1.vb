@@ -184,7 +184,7 @@ Public Class Form1
 
             Try
                 '  Nowa instancja exela
-                xlApp = New excel.Application
+                xlApp = New Excel.Application
             Catch ex As Exception
                 JK_Progres_Ukryj(JK_Progres)
                 JK_Komunikat(_Tlo.czerwony, _Ikona.Maska_Error, "Błąd", "Błąd uruchomienia Excel-a||" & ex.Message)
